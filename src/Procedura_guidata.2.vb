@@ -654,6 +654,13 @@ Partial Public Class Procedura_guidata
     Dim offline As Boolean = False
     Dim defaultBaudRateIndex As Integer = 6
     Dim lastBaudRateIndex As Integer = 6
+    Dim inifile As String = ""
+    Dim cult As String = "en"
+    Dim ricautAddr As Integer = 1
+    Dim ricautBaud As Integer = 6
+    Dim ricautParity As Integer = 0
+    Dim ricautComs() As String = {}
+    Dim ricautIndCom As Integer = 0
 
     Public Sub New()
         inifile = System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
@@ -682,7 +689,7 @@ Partial Public Class Procedura_guidata
     End Sub
 
 
-    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem1.Click
         wkdir = clsINI.INI_LEGGI(inifile, sezGenerale, keyWkDir, "")
         Dim dialog As New System.Windows.Forms.FolderBrowserDialog
         dialog.Description = My.Resources.WorkDir

@@ -75,7 +75,7 @@ Partial Public Class Procedura_guidata
     ''' Toggles output 1 (bit 0 of holding register 1) by read-modify-write, so the other output
     ''' bits are written back unchanged.
     ''' </summary>
-    Private Sub Button1_Click(sender As Object, e As EventArgs)
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ' Polling stops so Timer4 cannot send its own request between this read and write. It
         ' restarts only after the write.
         Timer4.Stop()
@@ -139,7 +139,7 @@ Partial Public Class Procedura_guidata
     ''' <summary>
     ''' Same toggle as output 1, on bit 2 (mask 4).
     ''' </summary>
-    Private Sub Button_output3_Click(sender As Object, e As EventArgs)
+    Private Sub Button_output3_Click(sender As Object, e As EventArgs) Handles Button_output3.Click
         Timer4.Stop()
         Dim v As Integer()
         Dim index As Integer
@@ -168,7 +168,7 @@ Partial Public Class Procedura_guidata
     ''' <summary>
     ''' Same toggle as output 1, on bit 3 (mask 8).
     ''' </summary>
-    Private Sub Button_output4_Click(sender As Object, e As EventArgs)
+    Private Sub Button_output4_Click(sender As Object, e As EventArgs) Handles Button_output4.Click
         Timer4.Stop()
         Dim v As Integer()
         Dim index As Integer
@@ -197,7 +197,7 @@ Partial Public Class Procedura_guidata
     ''' <summary>
     ''' Same toggle as output 1, on bit 4 (mask &amp;H10).
     ''' </summary>
-    Private Sub Button_output5_Click(sender As Object, e As EventArgs)
+    Private Sub Button_output5_Click(sender As Object, e As EventArgs) Handles Button_output5.Click
         Timer4.Stop()
         Dim v As Integer()
         Dim index As Integer
@@ -279,19 +279,19 @@ Partial Public Class Procedura_guidata
 
 #Region "MENU"
 
-    Private Sub ExitToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ExitToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExitToolStripMenuItem.Click
         Me.Close()
     End Sub
 
-    Private Sub LinguaToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub LinguaToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles LinguaToolStripMenuItem1.Click
         cambiaLingua(True)
     End Sub
 
-    Private Sub HelpToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub HelpToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles HelpToolStripMenuItem1.Click
         showHelp()
     End Sub
 
-    Private Sub ControllaAggiornamentoToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub ControllaAggiornamentoToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ControllaAggiornamentoToolStripMenuItem1.Click
         checkVersione()
     End Sub
 
@@ -339,15 +339,15 @@ Partial Public Class Procedura_guidata
         End If
     End Sub
 
-    Private Sub ComboBoxErrorMode_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBoxErrorMode_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxErrorMode.SelectedIndexChanged
         stato5()
     End Sub
 
-    Private Sub TrackBarSafeTimer_Scroll(sender As Object, e As EventArgs)
+    Private Sub TrackBarSafeTimer_Scroll(sender As Object, e As EventArgs) Handles TrackBarSafeTimer.Scroll
         stato6()
     End Sub
 
-    Private Sub ButtonTornaMenuCfg_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonTornaMenuCfg_Click(sender As Object, e As EventArgs) Handles ButtonTornaMenuCfg.Click
         ' Returns to the configuration menu (state 9) with only the back button enabled.
         stato = 9
         Me.btnAvanti.Enabled = False

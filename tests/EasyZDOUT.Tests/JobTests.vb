@@ -1,0 +1,279 @@
+Imports Controlli_Dratefen.Controlli
+Imports EasyZDOUT
+Imports R = EasyZDOUT.My.Resources.Resources
+
+''' <summary>One test a job of the wizard, driven through its own buttons, menus and timers.</summary>
+Public Class JobTests
+    Inherits WizardTest
+
+    <Fact>
+    Public Sub Start_ShowsFirstPageNotConnectedAndVersion()
+        Assert.Same(f.TabPage0, Page)
+        Assert.Equal(R.StNonConnesso, f.txtStato.Text)
+        Assert.Matches("^VER \d+\.\d+$", f.Label_versione.Text)
+        Assert.False(f.btnIndietro.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub Navigation_NextBackHomeAndConfigurationMenu()
+        f.btnAvanti.PerformClick()
+        Assert.Same(f.TabPage1, Page)
+        f.btnAvanti.PerformClick()
+        Assert.Same(f.TabPage2, Page)
+        f.btnIndietro.PerformClick()
+        Assert.Same(f.TabPage1, Page)
+        f.btnAvanti.PerformClick()
+        f.btnRicercaMan.PerformClick()
+        Assert.Same(f.TabPage4, Page)
+        f.btnIndietro.PerformClick()
+        Assert.Same(f.TabPage2, Page)
+        f.btnOffline.PerformClick()
+        f.btnModCfg.PerformClick()
+        Assert.Same(f.TabPage10, Page)
+        f.btnIndietro.PerformClick()
+        Assert.Same(f.TabPage9, Page)
+        f.ButtonHome.PerformClick()
+        Assert.Same(f.TabPage1, Page)
+    End Sub
+
+    <Fact>
+    Public Sub AutomaticSearch_FindsModuleAtAnotherAddress()
+        StartModule(addr:=3)
+        f.btnAvanti.PerformClick()
+        f.btnAvanti.PerformClick()
+        Dim shown = Answer(Sub()
+                               f.btnRicercaAut.PerformClick()
+                               Assert.Same(f.TabPage3, Page)
+                               Assert.True(WaitFor(Function() Page Is f.TabPage9))
+                           End Sub)
+        Assert.Equal(R.ConnessoaZ_D_OUT & " : " & Port & " Addr : 3 Baud : 38400 Parity : None", shown.Single())
+        Assert.Equal(3D, f.numModbusAddr.Value)
+        Assert.Equal(R.StConnesso & "1800", f.txtStato.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ManualConnection_ConnectsOrReportsNotConnected()
+        StartModule(addr:=1)
+        Dim shown = ConnectManually(addr:=2)
+        Assert.Equal(R.NonConnessoaZ_D_OUT, shown.Single())
+        Assert.Same(f.TabPage4, Page)
+        f.numModbusAddr.Value = 1
+        shown = Answer(AddressOf f.btnAvanti.PerformClick)
+        Assert.StartsWith(R.ConnessoaZ_D_OUT & " : " & Port, shown.Single())
+        Assert.Same(f.TabPage9, Page)
+    End Sub
+
+    <Fact>
+    Public Sub Offline_DisablesModuleButtonsAndSendSearchesFactorySettings()
+        f.btnAvanti.PerformClick()
+        f.btnAvanti.PerformClick()
+        f.btnOffline.PerformClick()
+        Assert.Same(f.TabPage9, Page)
+        Assert.False(f.btnTestCfg.Enabled)
+        Assert.False(f.btnLoadStrum.Enabled)
+        StartModule(addr:=1)
+        Answer(AddressOf f.btnNuovaCfg.PerformClick)
+        f.btnAvanti.PerformClick()
+        f.btnAvanti.PerformClick()
+        f.numMBaddr.Value = 9
+        f.btnAvanti.PerformClick()
+        Dim shown = Answer(AddressOf f.Btn_InviaCfg.PerformClick)
+        Assert.Equal(2, shown.Count)
+        Assert.StartsWith(R.ConnessoaZ_D_OUT & " : " & Port & " Addr : 1 Baud : 38400", shown(0))
+        Assert.Equal(R.SendOk, shown(1))
+        Assert.Equal(6 * 256 + 9, ModuleRegisters(5, 1).Single())
+    End Sub
+
+    <Fact>
+    Public Sub NewConfiguration_LoadsDefaultsAndSkipsSafetyPageWithoutErrorMode()
+        f.btnAvanti.PerformClick()
+        f.btnAvanti.PerformClick()
+        f.btnOffline.PerformClick()
+        Assert.Empty(Answer(AddressOf f.btnNuovaCfg.PerformClick))
+        Assert.Same(f.TabPage5, Page)
+        Assert.Equal(0, f.ComboBoxErrorMode.SelectedIndex)
+        Assert.False(f.GroupBoxValoriSicurezza.Enabled)
+        Assert.Equal(6, f.cmbMBbaud.SelectedIndex)
+        f.btnAvanti.PerformClick()
+        Assert.Same(f.TabPage7, Page)
+        f.btnIndietro.PerformClick()
+        f.ComboBoxErrorMode.SelectedIndex = 1
+        Assert.True(f.GroupBoxValoriSicurezza.Enabled)
+        f.btnAvanti.PerformClick()
+        Assert.Same(f.TabPage6, Page)
+        f.btnAvanti.PerformClick()
+        f.btnAvanti.PerformClick()
+        Assert.Same(f.TabPage8, Page)
+    End Sub
+
+    <Fact>
+    Public Sub SendConfiguration_WritesModuleRegisters()
+        StartModule()
+        ConnectManually()
+        Answer(AddressOf f.btnNuovaCfg.PerformClick)
+        f.ComboBoxErrorMode.SelectedIndex = 1
+        f.ComboBoxError2.SelectedIndex = 1
+        f.btnAvanti.PerformClick()
+        f.TrackBarSafeTimer.Value = 25
+        f.btnAvanti.PerformClick()
+        f.cmbMBparity.SelectedIndex = 1
+        f.numMBaddr.Value = 17
+        f.btnAvanti.PerformClick()
+        Assert.Equal(R.SendOk, Answer(AddressOf f.Btn_InviaCfg.PerformClick).Single())
+        ' Safety bits, safe time, flag word (even parity, error mode), baud index and address.
+        Assert.Equal({2, 25, 8 + 128, 6 * 256 + 17}, ModuleRegisters(2, 4))
+    End Sub
+
+    <Fact>
+    Public Sub SaveConfiguration_WritesZdoutFile()
+        f.btnAvanti.PerformClick()
+        f.btnAvanti.PerformClick()
+        f.btnOffline.PerformClick()
+        Answer(AddressOf f.btnNuovaCfg.PerformClick)
+        f.ComboBoxTipoUscite.SelectedIndex = 1
+        f.btnAvanti.PerformClick()
+        f.btnAvanti.PerformClick()
+        Dim file As String = IO.Path.Combine(Tmp, "saved.zdout")
+        Assert.Empty(Answer(AddressOf f.btnSaveCfgFile.PerformClick, file))
+        Assert.Equal("NC,1", INI_LEGGI(file, "CONFIGURATION", "NONC", ""))
+        Assert.Equal("38400 baud,6", INI_LEGGI(file, "CONFIGURATION", "MODBUS BAUD", ""))
+        Assert.Equal("1", INI_LEGGI(file, "CONFIGURATION", "MODBUS ADDR", ""))
+    End Sub
+
+    <Fact>
+    Public Sub LoadConfiguration_FillsTheFormOrReportsABadFile()
+        Dim good As String = IO.Path.Combine(Tmp, "good.zdout")
+        IO.File.WriteAllLines(good, {"[CONFIGURATION]", "MODBUS FROM=Software,1", "MODBUS BAUD=9600 baud,3", "MODBUS PARITY=Odd,2", "MODBUS ADDR=42",
+                                     "MODBUS DELAY=200 ms,1", "NONC=NC,1", "OUTPUTS ERROR MODE=Safety values,1", "SAFE TIME=300", "OUTPUTS SAFETY VALUES=5"})
+        Dim bad As String = IO.Path.Combine(Tmp, "bad.zdout")
+        IO.File.WriteAllText(bad, "not a configuration")
+        f.btnAvanti.PerformClick()
+        f.btnAvanti.PerformClick()
+        f.btnOffline.PerformClick()
+        f.btnModCfg.PerformClick()
+        Assert.Equal(R.ErrLoadFile, Answer(AddressOf f.btnLoadFile.PerformClick, bad).First())
+        Assert.Same(f.TabPage10, Page)
+        Assert.Empty(Answer(AddressOf f.btnLoadFile.PerformClick, good))
+        Assert.Same(f.TabPage11, Page)
+        Assert.Equal({3, 2, 1, 1, 1}, {f.cmbMBbaud.SelectedIndex, f.cmbMBparity.SelectedIndex, f.ComboBoxDelay.SelectedIndex, f.ComboBoxTipoUscite.SelectedIndex, f.ComboBoxErrorMode.SelectedIndex})
+        Assert.Equal({1, 0, 1, 0, 0}, {f.ComboBoxError1.SelectedIndex, f.ComboBoxError2.SelectedIndex, f.ComboBoxError3.SelectedIndex, f.ComboBoxError4.SelectedIndex, f.ComboBoxError5.SelectedIndex})
+        Assert.Equal(42D, f.numMBaddr.Value)
+        Assert.Equal(300, f.TrackBarSafeTimer.Value)
+    End Sub
+
+    <Fact>
+    Public Sub ReadConfiguration_FromModuleFillsTheForm()
+        StartModule(dip:=5)
+        ConnectManually()
+        f.btnModCfg.PerformClick()
+        Assert.Equal(R.ReadOk, Answer(AddressOf f.btnLoadStrum.PerformClick).Single())
+        Assert.Same(f.TabPage11, Page)
+        ' The stand-in's factory words: DIP switches set, 38400 baud, address 1, safe time 1 s.
+        Assert.Equal(0, f.cmbMBon.SelectedIndex)
+        Assert.Equal(6, f.cmbMBbaud.SelectedIndex)
+        Assert.Equal(1D, f.numMBaddr.Value)
+        Assert.Equal(10, f.TrackBarSafeTimer.Value)
+    End Sub
+
+    <Fact>
+    Public Sub ChangeConfiguration_ReturnsToFirstConfigurationPageKeepingValues()
+        StartModule()
+        ConnectManually()
+        f.btnModCfg.PerformClick()
+        Answer(AddressOf f.btnLoadStrum.PerformClick)
+        f.btnChangeCfg.PerformClick()
+        Assert.Same(f.TabPage5, Page)
+        Assert.Equal(6, f.cmbMBbaud.SelectedIndex)
+        f.btnAvanti.PerformClick()
+        Assert.Same(f.TabPage7, Page)
+    End Sub
+
+    <Fact>
+    Public Sub CopyToSeveralModules_SendsWithChosenAddress()
+        StartModule()
+        ConnectManually()
+        f.btnModCfg.PerformClick()
+        Answer(AddressOf f.btnLoadStrum.PerformClick)
+        f.btnSendMultipleStrum.PerformClick()
+        Assert.Same(f.TabPage12, Page)
+        f.numAddrSendMult.Value = 7
+        Assert.Equal(R.SendOk, Answer(AddressOf f.btn_sendClone.PerformClick).Single())
+        Assert.Equal(6 * 256 + 7, ModuleRegisters(5, 1).Single())
+        Assert.Equal(1, f.cmbMBon.SelectedIndex)
+    End Sub
+
+    <Fact>
+    Public Sub TestOutputs_ShowsAndTogglesOutputs()
+        StartModule()
+        ConnectManually()
+        f.btnTestCfg.PerformClick()
+        Assert.Same(f.TabPage13, Page)
+        Assert.True(WaitFor(Function() f.Led_out5.BackgroundImage IsNot Nothing))
+        Assert.False(Lit(f.Led_out3))
+        f.Button_output3.PerformClick()
+        Assert.True(Lit(f.Led_out3))
+        f.Button1.PerformClick()
+        Assert.Equal(5, ModuleRegisters(1, 1).Single())
+        f.Button_output3.PerformClick()
+        Assert.Equal(1, ModuleRegisters(1, 1).Single())
+        Assert.True(WaitFor(Function() Lit(f.Led_out1) AndAlso Not Lit(f.Led_out3)))
+    End Sub
+
+    <Fact>
+    Public Sub Language_ChosenLanguageIsUsedAtNextStart()
+        Dim shown = Answer(AddressOf f.LinguaToolStripMenuItem1.PerformClick, "Italiano")
+        Assert.Equal(R.avvertimentoRestart, shown.Single())
+        Assert.Equal("it", INI_LEGGI(Ini, "GENERAL", "LANGUAGE", ""))
+        Try
+            Dim again As Procedura_guidata = NewWizard()
+            Assert.Equal("Non connesso", again.txtStato.Text)
+            again.Dispose()
+        Finally
+            Threading.Thread.CurrentThread.CurrentUICulture = Globalization.CultureInfo.InvariantCulture
+            Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WorkingDirectory_ChosenFolderIsStored()
+        Answer(AddressOf f.ToolStripMenuItem1.PerformClick, Tmp)
+        Assert.Equal(Tmp, INI_LEGGI(Ini, "GENERAL", "WORKING DIR", ""))
+    End Sub
+
+    <Fact>
+    Public Sub Help_OpensWithoutMessage()
+        INI_SCRIVI(Ini, "HELP-en", "0", "welcome")
+        Assert.Empty(Answer(Sub()
+                                f.btnHelp.PerformClick()
+                                f.HelpToolStripMenuItem1.PerformClick()
+                            End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub CheckForUpdate_OffersNewerVersionOrSaysUpToDate()
+        Dim xml As String = IO.Path.Combine(Tmp, "update.xml")
+        INI_SCRIVI(Ini, "GENERAL", "UPDATE", xml)
+        INI_SCRIVI(Ini, "GENERAL", "UPDATE-NAME", "zdout")
+        IO.File.WriteAllText(xml, "<zdout><version>v999</version><url>ftp://localhost/</url></zdout>")
+        Assert.Equal(R.nuovaVersione, Answer(AddressOf f.ControllaAggiornamentoToolStripMenuItem1.PerformClick).Single())
+        IO.File.WriteAllText(xml, "<zdout><version>v000</version><url>ftp://localhost/</url></zdout>")
+        Assert.Equal(R.versioneAggiornata, Answer(AddressOf f.ControllaAggiornamentoToolStripMenuItem1.PerformClick).Single())
+        IO.File.Delete(xml)
+        Assert.Equal(R.Aggiornamento, Answer(AddressOf f.ControllaAggiornamentoToolStripMenuItem1.PerformClick).First())
+    End Sub
+
+    <Fact>
+    Public Sub Exit_AsksConfirmationAndCancelKeepsWindow()
+        Assert.Equal(R.FinePrg, Answer(AddressOf f.ExitToolStripMenuItem.PerformClick, DialogResult.Cancel).Single())
+        Assert.True(f.Visible)
+        Answer(AddressOf f.ExitToolStripMenuItem.PerformClick, DialogResult.OK)
+        Assert.False(f.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub EasySetupInit_KeepsOnlyFileMenu()
+        f.EasySetupInit()
+        Assert.Same(f.FileToolStripMenuItem1, f.MenuStrip1.Items.Cast(Of ToolStripItem)().Single())
+    End Sub
+
+End Class

@@ -304,7 +304,7 @@ Partial Public Class Procedura_guidata
         ElseIf stato = 7 Then
             stato = 8
 
-            stato8()
+            Stato_8()
 
             btnIndietro.Enabled = True
             btnAvanti.Enabled = True

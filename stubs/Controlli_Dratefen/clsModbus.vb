@@ -34,7 +34,7 @@ Namespace Controlli
 
         ''' <summary>Writes the first count values from start; returns {start, count} as the module echoes them.</summary>
         Public Function Write_Multiple_Register(ByVal start As Integer, ByVal count As Integer, ByVal values() As Integer) As Integer()
-            Dim pdu(5 + 2 * count - 1) As Byte
+            Dim pdu(5 + 2 * count) As Byte
             pdu(0) = 16 : pdu(1) = start >> 8 : pdu(2) = start And 255
             pdu(3) = count >> 8 : pdu(4) = count And 255 : pdu(5) = 2 * count
             For i As Integer = 0 To count - 1

@@ -1,0 +1,130 @@
+Imports Controlli_Dratefen.Controlli
+Imports EasyZDOUT
+Imports R = EasyZDOUT.My.Resources.Resources
+
+''' <summary>The rules and error paths the jobs rest on.</summary>
+Public Class RuleTests
+    Inherits WizardTest
+
+    Private Function Indices() As Integer()
+        Return {f.ComboBoxTipoUscite.SelectedIndex, f.ComboBoxErrorMode.SelectedIndex, f.ComboBoxDelay.SelectedIndex, f.cmbMBparity.SelectedIndex, f.cmbMBbaud.SelectedIndex,
+                f.ComboBoxError1.SelectedIndex, f.ComboBoxError2.SelectedIndex, f.ComboBoxError3.SelectedIndex, f.ComboBoxError4.SelectedIndex, f.ComboBoxError5.SelectedIndex, f.numMBaddr.Value, f.TrackBarSafeTimer.Value}
+    End Function
+
+    Private Sub SetNonDefaults(tipo As Integer)
+        f.ComboBoxTipoUscite.SelectedIndex = tipo
+        f.ComboBoxErrorMode.SelectedIndex = 1
+        f.ComboBoxError1.SelectedIndex = 1
+        f.ComboBoxError3.SelectedIndex = 1
+        f.TrackBarSafeTimer.Value = 77
+        f.cmbMBparity.SelectedIndex = 2
+        f.ComboBoxDelay.SelectedIndex = 1
+        f.cmbMBbaud.SelectedIndex = 8
+        f.numMBaddr.Value = 17
+    End Sub
+
+    <Theory>
+    <InlineData(0, 5, 0 + 4 + 8 + 16 + 128)>
+    <InlineData(1, 2 + 8 + 16, 1 + 4 + 8 + 16 + 128)>
+    Public Sub SendThenRead_PacksAndUnpacksRegisters(tipo As Integer, safety As Integer, flags As Integer)
+        StartModule()
+        ConnectManually()
+        Answer(AddressOf f.btnNuovaCfg.PerformClick)
+        SetNonDefaults(tipo)
+        Dim sent = Indices()
+        f.btnAvanti.PerformClick()
+        f.btnAvanti.PerformClick()
+        f.btnAvanti.PerformClick()
+        Assert.Equal(R.SendOk, Answer(AddressOf f.Btn_InviaCfg.PerformClick).Single())
+        Assert.Equal({safety, 77, flags, 8 * 256 + 17}, ModuleRegisters(2, 4))
+        f.btnAvanti.PerformClick()
+        Answer(AddressOf f.btnNuovaCfg.PerformClick)
+        Assert.NotEqual(sent, Indices())
+        f.btnAvanti.PerformClick()
+        f.btnAvanti.PerformClick()
+        f.btnAvanti.PerformClick()
+        Assert.Same(f.TabPage9, Page)
+        f.btnModCfg.PerformClick()
+        Assert.Equal(R.ReadOk, Answer(AddressOf f.btnLoadStrum.PerformClick).Single())
+        Assert.Equal(sent, Indices())
+    End Sub
+
+    <Fact>
+    Public Sub SaveThenLoad_RestoresEveryCombo()
+        f.btnAvanti.PerformClick()
+        f.btnAvanti.PerformClick()
+        f.btnOffline.PerformClick()
+        Answer(AddressOf f.btnNuovaCfg.PerformClick)
+        SetNonDefaults(1)
+        Dim saved = Indices()
+        f.btnAvanti.PerformClick()
+        f.btnAvanti.PerformClick()
+        f.btnAvanti.PerformClick()
+        Dim file As String = IO.Path.Combine(Tmp, "roundtrip.zdout")
+        Answer(AddressOf f.btnSaveCfgFile.PerformClick, file)
+        f.btnAvanti.PerformClick()
+        Answer(AddressOf f.btnNuovaCfg.PerformClick)
+        Assert.NotEqual(saved, Indices())
+        f.btnAvanti.PerformClick()
+        f.btnAvanti.PerformClick()
+        f.btnAvanti.PerformClick()
+        f.btnModCfg.PerformClick()
+        Assert.Empty(Answer(AddressOf f.btnLoadFile.PerformClick, file))
+        Assert.Equal(saved, Indices())
+    End Sub
+
+    <Fact>
+    Public Sub FirmwareBelow1750_IsRefusedByManualAndAutomaticSearch()
+        StartModule(fw:=1749)
+        Assert.Equal(R.FwError, ConnectManually().Single())
+        Assert.Same(f.TabPage4, Page)
+        Assert.Equal(R.StNonConnesso, f.txtStato.Text)
+        f.btnIndietro.PerformClick()
+        Dim shown = Answer(Sub()
+                               f.btnRicercaAut.PerformClick()
+                               Assert.True(WaitFor(Function() Page Is f.TabPage2))
+                           End Sub)
+        Assert.Equal(R.FwError, shown.Single())
+    End Sub
+
+    <Fact>
+    Public Sub AutomaticSearch_WithoutModuleStopsOrEndsNotFound()
+        f.btnAvanti.PerformClick()
+        f.btnAvanti.PerformClick()
+        f.btnRicercaAut.PerformClick()
+        Assert.True(WaitFor(Function() f.pBarRicercaAut.Value > 2))
+        f.btnStopRicAut.PerformClick()
+        Assert.Same(f.TabPage2, Page)
+        Dim shown = Answer(Sub()
+                               f.btnRicercaAut.PerformClick()
+                               Assert.True(WaitFor(Function() Page Is f.TabPage2, 120))
+                           End Sub)
+        Assert.Equal(R.NonTrovatoZ_D_OUT, shown.Single())
+        Assert.Equal(R.StNonConnesso, f.txtStato.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ModuleGone_ReadSendAndTestReportIt()
+        Dim m = StartModule()
+        ConnectManually()
+        Answer(AddressOf f.btnNuovaCfg.PerformClick)
+        f.btnAvanti.PerformClick()
+        f.btnAvanti.PerformClick()
+        StopModule(m)
+        Assert.Equal(R.SendErr, Answer(AddressOf f.Btn_InviaCfg.PerformClick).First())
+        f.btnAvanti.PerformClick()
+        f.btnModCfg.PerformClick()
+        Assert.Equal(R.ReadErr, Answer(AddressOf f.btnLoadStrum.PerformClick).First())
+        Assert.Same(f.TabPage2, Page)
+        m = StartModule()
+        f.btnRicercaMan.PerformClick()
+        f.cmbModbusCom.SelectedItem = Port
+        Answer(AddressOf f.btnAvanti.PerformClick)
+        f.btnTestCfg.PerformClick()
+        Assert.True(WaitFor(Function() f.Led_out1.BackgroundImage IsNot Nothing))
+        StopModule(m)
+        Dim shown = Answer(Sub() Assert.True(WaitFor(Function() Page Is f.TabPage2)))
+        Assert.Equal(R.CambioParModbus, shown.Single())
+    End Sub
+
+End Class

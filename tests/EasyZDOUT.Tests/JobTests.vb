@@ -39,8 +39,7 @@ Public Class JobTests
     <Fact>
     Public Sub AutomaticSearch_FindsModuleAtAnotherAddress()
         StartModule(addr:=3)
-        f.btnAvanti.PerformClick()
-        f.btnAvanti.PerformClick()
+        NextPage(2)
         Dim shown = Answer(Sub()
                                f.btnRicercaAut.PerformClick()
                                Assert.Same(f.TabPage3, Page)
@@ -65,16 +64,13 @@ Public Class JobTests
 
     <Fact>
     Public Sub Offline_DisablesModuleButtonsAndSendSearchesFactorySettings()
-        f.btnAvanti.PerformClick()
-        f.btnAvanti.PerformClick()
-        f.btnOffline.PerformClick()
+        GoOffline()
         Assert.Same(f.TabPage9, Page)
         Assert.False(f.btnTestCfg.Enabled)
         Assert.False(f.btnLoadStrum.Enabled)
         StartModule(addr:=1)
         Answer(AddressOf f.btnNuovaCfg.PerformClick)
-        f.btnAvanti.PerformClick()
-        f.btnAvanti.PerformClick()
+        NextPage(2)
         f.numMBaddr.Value = 9
         f.btnAvanti.PerformClick()
         Dim shown = Answer(AddressOf f.Btn_InviaCfg.PerformClick)
@@ -86,9 +82,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub NewConfiguration_LoadsDefaultsAndSkipsSafetyPageWithoutErrorMode()
-        f.btnAvanti.PerformClick()
-        f.btnAvanti.PerformClick()
-        f.btnOffline.PerformClick()
+        GoOffline()
         Assert.Empty(Answer(AddressOf f.btnNuovaCfg.PerformClick))
         Assert.Same(f.TabPage5, Page)
         Assert.Equal(0, f.ComboBoxErrorMode.SelectedIndex)
@@ -101,8 +95,7 @@ Public Class JobTests
         Assert.True(f.GroupBoxValoriSicurezza.Enabled)
         f.btnAvanti.PerformClick()
         Assert.Same(f.TabPage6, Page)
-        f.btnAvanti.PerformClick()
-        f.btnAvanti.PerformClick()
+        NextPage(2)
         Assert.Same(f.TabPage8, Page)
     End Sub
 
@@ -126,13 +119,10 @@ Public Class JobTests
 
     <Fact>
     Public Sub SaveConfiguration_WritesZdoutFile()
-        f.btnAvanti.PerformClick()
-        f.btnAvanti.PerformClick()
-        f.btnOffline.PerformClick()
+        GoOffline()
         Answer(AddressOf f.btnNuovaCfg.PerformClick)
         f.ComboBoxTipoUscite.SelectedIndex = 1
-        f.btnAvanti.PerformClick()
-        f.btnAvanti.PerformClick()
+        NextPage(2)
         Dim file As String = IO.Path.Combine(Tmp, "saved.zdout")
         Assert.Empty(Answer(AddressOf f.btnSaveCfgFile.PerformClick, file))
         Assert.Equal("NC,1", INI_LEGGI(file, "CONFIGURATION", "NONC", ""))
@@ -147,9 +137,7 @@ Public Class JobTests
                                      "MODBUS DELAY=200 ms,1", "NONC=NC,1", "OUTPUTS ERROR MODE=Safety values,1", "SAFE TIME=300", "OUTPUTS SAFETY VALUES=5"})
         Dim bad As String = IO.Path.Combine(Tmp, "bad.zdout")
         IO.File.WriteAllText(bad, "not a configuration")
-        f.btnAvanti.PerformClick()
-        f.btnAvanti.PerformClick()
-        f.btnOffline.PerformClick()
+        GoOffline()
         f.btnModCfg.PerformClick()
         Assert.Equal(R.ErrLoadFile, Answer(AddressOf f.btnLoadFile.PerformClick, bad).First())
         Assert.Same(f.TabPage10, Page)

@@ -124,10 +124,22 @@ Public MustInherit Class WizardTest
         Return True
     End Function
 
+    ''' <summary>Presses Next times times.</summary>
+    Protected Sub NextPage(Optional times As Integer = 1)
+        For i As Integer = 1 To times
+            f.btnAvanti.PerformClick()
+        Next
+    End Sub
+
+    ''' <summary>Pages 0 to 2, then offline to the configuration menu (page 9).</summary>
+    Protected Sub GoOffline()
+        NextPage(2)
+        f.btnOffline.PerformClick()
+    End Sub
+
     ''' <summary>Pages 0 to 2, then a manual connection to the stand-in at addr; returns the messages shown.</summary>
     Protected Function ConnectManually(Optional addr As Integer = 1) As List(Of String)
-        f.btnAvanti.PerformClick()
-        f.btnAvanti.PerformClick()
+        NextPage(2)
         f.btnRicercaMan.PerformClick()
         f.cmbModbusCom.SelectedItem = Port
         f.numModbusAddr.Value = addr

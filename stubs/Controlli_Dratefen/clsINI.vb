@@ -9,12 +9,10 @@ Namespace Controlli
             Dim inSection As Boolean = False
             For Each line As String In IO.File.ReadAllLines(file)
                 Dim t As String = line.Trim()
-                If t.StartsWith("[") AndAlso t.EndsWith("]") Then
-                    inSection = String.Equals(t.Substring(1, t.Length - 2).Trim(), section, StringComparison.OrdinalIgnoreCase)
-                ElseIf inSection AndAlso t.Contains("=") Then
-                    If String.Equals(t.Substring(0, t.IndexOf("=")).Trim(), key, StringComparison.OrdinalIgnoreCase) Then
-                        Return t.Substring(t.IndexOf("=") + 1).Trim()
-                    End If
+                If Header(t) IsNot Nothing Then
+                    inSection = Same(Header(t), section)
+                ElseIf inSection AndAlso Same(KeyOf(t), key) Then
+                    Return t.Substring(t.IndexOf("=") + 1).Trim()
                 End If
             Next
             Return def
@@ -31,13 +29,13 @@ Namespace Controlli
             Dim sectionEnd As Integer = lines.Count
             For i As Integer = 0 To lines.Count - 1
                 Dim t As String = lines(i).Trim()
-                If t.StartsWith("[") AndAlso t.EndsWith("]") Then
+                If Header(t) IsNot Nothing Then
                     If sectionStart >= 0 Then
                         sectionEnd = i
                         Exit For
                     End If
-                    If String.Equals(t.Substring(1, t.Length - 2).Trim(), section, StringComparison.OrdinalIgnoreCase) Then sectionStart = i
-                ElseIf sectionStart >= 0 AndAlso t.Contains("=") AndAlso String.Equals(t.Substring(0, t.IndexOf("=")).Trim(), key, StringComparison.OrdinalIgnoreCase) Then
+                    If Same(Header(t), section) Then sectionStart = i
+                ElseIf sectionStart >= 0 AndAlso Same(KeyOf(t), key) Then
                     lines(i) = entry
                     IO.File.WriteAllLines(file, lines)
                     Return
@@ -55,6 +53,23 @@ Namespace Controlli
             End If
             IO.File.WriteAllLines(file, lines)
         End Sub
+
+        ''' <summary>The section name of a trimmed "[name]" line, or Nothing.</summary>
+        Private Function Header(ByVal t As String) As String
+            If t.StartsWith("[") AndAlso t.EndsWith("]") Then Return t.Substring(1, t.Length - 2).Trim()
+            Return Nothing
+        End Function
+
+        ''' <summary>The key of a trimmed "key=value" line, or Nothing.</summary>
+        Private Function KeyOf(ByVal t As String) As String
+            If t.Contains("=") Then Return t.Substring(0, t.IndexOf("=")).Trim()
+            Return Nothing
+        End Function
+
+        ''' <summary>Section and key names compare without case.</summary>
+        Private Function Same(ByVal name As String, ByVal wanted As String) As Boolean
+            Return name IsNot Nothing AndAlso String.Equals(name, wanted, StringComparison.OrdinalIgnoreCase)
+        End Function
 
     End Module
 

@@ -18,18 +18,12 @@ Namespace Controlli
         Public Function Read_Holding_Registers(ByVal start As Integer, ByVal count As Integer) As Integer()
             Dim ans As Byte() = Transact(New Byte() {3, start >> 8, start And 255, count >> 8, count And 255}, 3 + 2 * count)
             If ans.Length = 0 OrElse ans(2) <> 2 * count Then Return New Integer() {}
-            Dim v(count - 1) As Integer
-            For i As Integer = 0 To count - 1
-                v(i) = ans(3 + 2 * i) * 256 + ans(4 + 2 * i)
-            Next
-            Return v
+            Return Words(ans, 3, count)
         End Function
 
         ''' <summary>Returns {register, value} as the module echoes them.</summary>
         Public Function Write_Single_Register(ByVal reg As Integer, ByVal value As Integer) As Integer()
-            Dim ans As Byte() = Transact(New Byte() {6, reg >> 8, reg And 255, (value >> 8) And 255, value And 255}, 6)
-            If ans.Length = 0 Then Return New Integer() {}
-            Return New Integer() {ans(2) * 256 + ans(3), ans(4) * 256 + ans(5)}
+            Return Words(Transact(New Byte() {6, reg >> 8, reg And 255, (value >> 8) And 255, value And 255}, 6), 2, 2)
         End Function
 
         ''' <summary>Writes the first count values from start; returns {start, count} as the module echoes them.</summary>
@@ -41,9 +35,7 @@ Namespace Controlli
                 pdu(6 + 2 * i) = (values(i) >> 8) And 255
                 pdu(7 + 2 * i) = values(i) And 255
             Next
-            Dim ans As Byte() = Transact(pdu, 6)
-            If ans.Length = 0 Then Return New Integer() {}
-            Return New Integer() {ans(2) * 256 + ans(3), ans(4) * 256 + ans(5)}
+            Return Words(Transact(pdu, 6), 2, 2)
         End Function
 
         ''' <summary>Sends address + pdu + CRC and returns the answer without its CRC (answerLen bytes: address, function, data), or an empty array.</summary>
@@ -72,6 +64,16 @@ Namespace Controlli
                 End Try
             Next
             Return New Byte() {}
+        End Function
+
+        ''' <summary>count big-endian words of ans from byte first; empty when ans is empty (no valid answer).</summary>
+        Private Shared Function Words(ByVal ans As Byte(), ByVal first As Integer, ByVal count As Integer) As Integer()
+            If ans.Length = 0 Then Return New Integer() {}
+            Dim v(count - 1) As Integer
+            For i As Integer = 0 To count - 1
+                v(i) = ans(first + 2 * i) * 256 + ans(first + 1 + 2 * i)
+            Next
+            Return v
         End Function
 
         Private Shared Sub AddCrc(ByVal frame As Byte())

@@ -12,7 +12,7 @@ Namespace Controlli
             Return SerialPort.GetPortNames()
         End Function
 
-        ''' <summary>Opens portName with these settings, which a later Reopen uses again. Throws when the port cannot be opened.</summary>
+        ''' <summary>Opens portName with these settings, which Send uses again to reopen a closed port. Throws when the port cannot be opened.</summary>
         Public Sub Serial_Open(ByVal portName As String, ByVal baud As Integer, ByVal parity As Parity, ByVal dataBits As Integer, ByVal stopBits As StopBits, ByVal timeoutMs As Integer, ByVal handshake As Handshake)
             Serial_Close()
             port = New SerialPort(portName, baud, parity, dataBits, stopBits)

@@ -335,6 +335,9 @@ Partial Public Class Procedura_guidata
     Private Sub nuovaTab()
         ' This assumes exactly one page is on screen. stato must be a valid index into tabs,
         ' otherwise Add throws after the current page is already gone.
+        ' The focus leaves the page first: Mono's TabControl throws in OnEnter when the page that
+        ' holds the focused control (a page button clicked with the mouse) is removed.
+        TabControl1.Focus()
         TabControl1.TabPages.RemoveAt(0)
         TabControl1.TabPages.Add(tabs(stato))
         TabControl1.TabPages(0).Text = ""

@@ -124,6 +124,12 @@ Public MustInherit Class WizardTest
         Return True
     End Function
 
+    ''' <summary>Presses a button as the mouse does: the button takes the focus, then is clicked.</summary>
+    Protected Sub Press(b As Button)
+        f.ActiveControl = b
+        b.PerformClick()
+    End Sub
+
     ''' <summary>Presses Next times times.</summary>
     Protected Sub NextPage(Optional times As Integer = 1)
         For i As Integer = 1 To times
@@ -134,13 +140,13 @@ Public MustInherit Class WizardTest
     ''' <summary>Pages 0 to 2, then offline to the configuration menu (page 9).</summary>
     Protected Sub GoOffline()
         NextPage(2)
-        f.btnOffline.PerformClick()
+        Press(f.btnOffline)
     End Sub
 
     ''' <summary>Pages 0 to 2, then a manual connection to the stand-in at addr; returns the messages shown.</summary>
     Protected Function ConnectManually(Optional addr As Integer = 1) As List(Of String)
         NextPage(2)
-        f.btnRicercaMan.PerformClick()
+        Press(f.btnRicercaMan)
         f.cmbModbusCom.SelectedItem = Port
         f.numModbusAddr.Value = addr
         Return Answer(AddressOf f.btnAvanti.PerformClick)

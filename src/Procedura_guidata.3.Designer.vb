@@ -105,6 +105,7 @@ Partial Class Procedura_guidata
     'NOTE: The following procedure is required by the Windows Form Designer
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Procedura_guidata))
         Me.components = New System.ComponentModel.Container()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.FileToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
@@ -267,38 +268,38 @@ Partial Class Procedura_guidata
         '
         Me.FileToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem1, Me.ExitToolStripMenuItem})
         Me.FileToolStripMenuItem1.Name = "FileToolStripMenuItem1"
-        Me.FileToolStripMenuItem1.Text = "File"
+        resources.ApplyResources(Me.FileToolStripMenuItem1, "FileToolStripMenuItem1")
         '
         'ToolStripMenuItem1
         '
         Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-        Me.ToolStripMenuItem1.Text = "Working directory"
+        resources.ApplyResources(Me.ToolStripMenuItem1, "ToolStripMenuItem1")
         '
         'ExitToolStripMenuItem
         '
         Me.ExitToolStripMenuItem.Name = "ExitToolStripMenuItem"
-        Me.ExitToolStripMenuItem.Text = "Exit"
+        resources.ApplyResources(Me.ExitToolStripMenuItem, "ExitToolStripMenuItem")
         '
         'LinguaToolStripMenuItem1
         '
         Me.LinguaToolStripMenuItem1.Name = "LinguaToolStripMenuItem1"
-        Me.LinguaToolStripMenuItem1.Text = "Language"
+        resources.ApplyResources(Me.LinguaToolStripMenuItem1, "LinguaToolStripMenuItem1")
         '
         'InformazioniToolStripMenuItem
         '
         Me.InformazioniToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HelpToolStripMenuItem1, Me.ControllaAggiornamentoToolStripMenuItem1})
         Me.InformazioniToolStripMenuItem.Name = "InformazioniToolStripMenuItem"
-        Me.InformazioniToolStripMenuItem.Text = "?"
+        resources.ApplyResources(Me.InformazioniToolStripMenuItem, "InformazioniToolStripMenuItem")
         '
         'HelpToolStripMenuItem1
         '
         Me.HelpToolStripMenuItem1.Name = "HelpToolStripMenuItem1"
-        Me.HelpToolStripMenuItem1.Text = "Help"
+        resources.ApplyResources(Me.HelpToolStripMenuItem1, "HelpToolStripMenuItem1")
         '
         'ControllaAggiornamentoToolStripMenuItem1
         '
         Me.ControllaAggiornamentoToolStripMenuItem1.Name = "ControllaAggiornamentoToolStripMenuItem1"
-        Me.ControllaAggiornamentoToolStripMenuItem1.Text = "Check for update"
+        resources.ApplyResources(Me.ControllaAggiornamentoToolStripMenuItem1, "ControllaAggiornamentoToolStripMenuItem1")
         '
         'TabControl1
         '
@@ -382,49 +383,49 @@ Partial Class Procedura_guidata
         Me.Label12.Location = New System.Drawing.Point(10, 10)
         Me.Label12.Name = "Label12"
         Me.Label12.Size = New System.Drawing.Size(540, 40)
-        Me.Label12.Text = "Welcome. This wizard configures Z-D-OUT digital output modules."
+        resources.ApplyResources(Me.Label12, "Label12")
         '
         'Label13
         '
         Me.Label13.Location = New System.Drawing.Point(10, 10)
         Me.Label13.Name = "Label13"
         Me.Label13.Size = New System.Drawing.Size(540, 40)
-        Me.Label13.Text = "Connect the module to a serial port of this computer, then press Next."
+        resources.ApplyResources(Me.Label13, "Label13")
         '
         'Label14
         '
         Me.Label14.Location = New System.Drawing.Point(10, 10)
         Me.Label14.Name = "Label14"
         Me.Label14.Size = New System.Drawing.Size(540, 40)
-        Me.Label14.Text = "How do you want to reach the module?"
+        resources.ApplyResources(Me.Label14, "Label14")
         '
         'btnRicercaAut
         '
         Me.btnRicercaAut.Location = New System.Drawing.Point(10, 60)
         Me.btnRicercaAut.Name = "btnRicercaAut"
         Me.btnRicercaAut.Size = New System.Drawing.Size(200, 30)
-        Me.btnRicercaAut.Text = "Automatic search"
+        resources.ApplyResources(Me.btnRicercaAut, "btnRicercaAut")
         '
         'btnRicercaMan
         '
         Me.btnRicercaMan.Location = New System.Drawing.Point(10, 100)
         Me.btnRicercaMan.Name = "btnRicercaMan"
         Me.btnRicercaMan.Size = New System.Drawing.Size(200, 30)
-        Me.btnRicercaMan.Text = "Manual connection"
+        resources.ApplyResources(Me.btnRicercaMan, "btnRicercaMan")
         '
         'btnOffline
         '
         Me.btnOffline.Location = New System.Drawing.Point(10, 140)
         Me.btnOffline.Name = "btnOffline"
         Me.btnOffline.Size = New System.Drawing.Size(200, 30)
-        Me.btnOffline.Text = "Offline"
+        resources.ApplyResources(Me.btnOffline, "btnOffline")
         '
         'Label33
         '
         Me.Label33.Location = New System.Drawing.Point(10, 10)
         Me.Label33.Name = "Label33"
         Me.Label33.Size = New System.Drawing.Size(540, 40)
-        Me.Label33.Text = "Searching for the module on every serial port..."
+        resources.ApplyResources(Me.Label33, "Label33")
         '
         'pBarRicercaAut
         '
@@ -437,21 +438,21 @@ Partial Class Procedura_guidata
         Me.btnStopRicAut.Location = New System.Drawing.Point(10, 100)
         Me.btnStopRicAut.Name = "btnStopRicAut"
         Me.btnStopRicAut.Size = New System.Drawing.Size(100, 30)
-        Me.btnStopRicAut.Text = "Stop"
+        resources.ApplyResources(Me.btnStopRicAut, "btnStopRicAut")
         '
         'Label102
         '
         Me.Label102.Location = New System.Drawing.Point(10, 10)
         Me.Label102.Name = "Label102"
         Me.Label102.Size = New System.Drawing.Size(540, 40)
-        Me.Label102.Text = "Connection settings of the module."
+        resources.ApplyResources(Me.Label102, "Label102")
         '
         'Label103
         '
         Me.Label103.Location = New System.Drawing.Point(10, 63)
         Me.Label103.Name = "Label103"
         Me.Label103.Size = New System.Drawing.Size(150, 20)
-        Me.Label103.Text = "Port"
+        resources.ApplyResources(Me.Label103, "Label103")
         '
         'cmbModbusCom
         '
@@ -465,7 +466,7 @@ Partial Class Procedura_guidata
         Me.Label104.Location = New System.Drawing.Point(10, 93)
         Me.Label104.Name = "Label104"
         Me.Label104.Size = New System.Drawing.Size(150, 20)
-        Me.Label104.Text = "Baud rate"
+        resources.ApplyResources(Me.Label104, "Label104")
         '
         'cmbModbusBaud
         '
@@ -480,11 +481,11 @@ Partial Class Procedura_guidata
         Me.Label105.Location = New System.Drawing.Point(10, 123)
         Me.Label105.Name = "Label105"
         Me.Label105.Size = New System.Drawing.Size(150, 20)
-        Me.Label105.Text = "Parity"
+        resources.ApplyResources(Me.Label105, "Label105")
         '
         'cmbModbusParity
         '
-        Me.cmbModbusParity.Items.AddRange(New Object() {"None", "Even", "Odd"})
+        Me.cmbModbusParity.Items.AddRange(New Object() {resources.GetString("cmbModbusParity.Items"), resources.GetString("cmbModbusParity.Items1"), resources.GetString("cmbModbusParity.Items2")})
         Me.cmbModbusParity.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbModbusParity.Location = New System.Drawing.Point(170, 120)
         Me.cmbModbusParity.Name = "cmbModbusParity"
@@ -495,7 +496,7 @@ Partial Class Procedura_guidata
         Me.Label106.Location = New System.Drawing.Point(10, 153)
         Me.Label106.Name = "Label106"
         Me.Label106.Size = New System.Drawing.Size(150, 20)
-        Me.Label106.Text = "Address"
+        resources.ApplyResources(Me.Label106, "Label106")
         '
         'numModbusAddr
         '
@@ -511,18 +512,18 @@ Partial Class Procedura_guidata
         Me.Label107.Location = New System.Drawing.Point(10, 10)
         Me.Label107.Name = "Label107"
         Me.Label107.Size = New System.Drawing.Size(540, 40)
-        Me.Label107.Text = "Outputs and behaviour on a communication error."
+        resources.ApplyResources(Me.Label107, "Label107")
         '
         'Label108
         '
         Me.Label108.Location = New System.Drawing.Point(10, 63)
         Me.Label108.Name = "Label108"
         Me.Label108.Size = New System.Drawing.Size(150, 20)
-        Me.Label108.Text = "Error mode"
+        resources.ApplyResources(Me.Label108, "Label108")
         '
         'ComboBoxErrorMode
         '
-        Me.ComboBoxErrorMode.Items.AddRange(New Object() {"No action", "Safety values"})
+        Me.ComboBoxErrorMode.Items.AddRange(New Object() {resources.GetString("ComboBoxErrorMode.Items"), resources.GetString("ComboBoxErrorMode.Items1")})
         Me.ComboBoxErrorMode.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxErrorMode.Location = New System.Drawing.Point(170, 60)
         Me.ComboBoxErrorMode.Name = "ComboBoxErrorMode"
@@ -533,7 +534,7 @@ Partial Class Procedura_guidata
         Me.Label109.Location = New System.Drawing.Point(10, 93)
         Me.Label109.Name = "Label109"
         Me.Label109.Size = New System.Drawing.Size(150, 20)
-        Me.Label109.Text = "Output type"
+        resources.ApplyResources(Me.Label109, "Label109")
         '
         'ComboBoxTipoUscite
         '
@@ -549,18 +550,18 @@ Partial Class Procedura_guidata
         Me.GroupBoxValoriSicurezza.Location = New System.Drawing.Point(10, 120)
         Me.GroupBoxValoriSicurezza.Name = "GroupBoxValoriSicurezza"
         Me.GroupBoxValoriSicurezza.Size = New System.Drawing.Size(540, 80)
-        Me.GroupBoxValoriSicurezza.Text = "Safety values"
+        resources.ApplyResources(Me.GroupBoxValoriSicurezza, "GroupBoxValoriSicurezza")
         '
         'Label17
         '
         Me.Label17.Location = New System.Drawing.Point(10, 20)
         Me.Label17.Name = "Label17"
         Me.Label17.Size = New System.Drawing.Size(95, 20)
-        Me.Label17.Text = "Output 1"
+        resources.ApplyResources(Me.Label17, "Label17")
         '
         'ComboBoxError1
         '
-        Me.ComboBoxError1.Items.AddRange(New Object() {"Off", "On"})
+        Me.ComboBoxError1.Items.AddRange(New Object() {resources.GetString("ComboBoxError1.Items"), resources.GetString("ComboBoxError1.Items1")})
         Me.ComboBoxError1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxError1.Location = New System.Drawing.Point(10, 42)
         Me.ComboBoxError1.Name = "ComboBoxError1"
@@ -571,11 +572,11 @@ Partial Class Procedura_guidata
         Me.Label18.Location = New System.Drawing.Point(115, 20)
         Me.Label18.Name = "Label18"
         Me.Label18.Size = New System.Drawing.Size(95, 20)
-        Me.Label18.Text = "Output 2"
+        resources.ApplyResources(Me.Label18, "Label18")
         '
         'ComboBoxError2
         '
-        Me.ComboBoxError2.Items.AddRange(New Object() {"Off", "On"})
+        Me.ComboBoxError2.Items.AddRange(New Object() {resources.GetString("ComboBoxError2.Items"), resources.GetString("ComboBoxError2.Items1")})
         Me.ComboBoxError2.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxError2.Location = New System.Drawing.Point(115, 42)
         Me.ComboBoxError2.Name = "ComboBoxError2"
@@ -586,11 +587,11 @@ Partial Class Procedura_guidata
         Me.Label19.Location = New System.Drawing.Point(220, 20)
         Me.Label19.Name = "Label19"
         Me.Label19.Size = New System.Drawing.Size(95, 20)
-        Me.Label19.Text = "Output 3"
+        resources.ApplyResources(Me.Label19, "Label19")
         '
         'ComboBoxError3
         '
-        Me.ComboBoxError3.Items.AddRange(New Object() {"Off", "On"})
+        Me.ComboBoxError3.Items.AddRange(New Object() {resources.GetString("ComboBoxError3.Items"), resources.GetString("ComboBoxError3.Items1")})
         Me.ComboBoxError3.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxError3.Location = New System.Drawing.Point(220, 42)
         Me.ComboBoxError3.Name = "ComboBoxError3"
@@ -601,11 +602,11 @@ Partial Class Procedura_guidata
         Me.Label20.Location = New System.Drawing.Point(325, 20)
         Me.Label20.Name = "Label20"
         Me.Label20.Size = New System.Drawing.Size(95, 20)
-        Me.Label20.Text = "Output 4"
+        resources.ApplyResources(Me.Label20, "Label20")
         '
         'ComboBoxError4
         '
-        Me.ComboBoxError4.Items.AddRange(New Object() {"Off", "On"})
+        Me.ComboBoxError4.Items.AddRange(New Object() {resources.GetString("ComboBoxError4.Items"), resources.GetString("ComboBoxError4.Items1")})
         Me.ComboBoxError4.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxError4.Location = New System.Drawing.Point(325, 42)
         Me.ComboBoxError4.Name = "ComboBoxError4"
@@ -616,11 +617,11 @@ Partial Class Procedura_guidata
         Me.Label21.Location = New System.Drawing.Point(430, 20)
         Me.Label21.Name = "Label21"
         Me.Label21.Size = New System.Drawing.Size(95, 20)
-        Me.Label21.Text = "Output 5"
+        resources.ApplyResources(Me.Label21, "Label21")
         '
         'ComboBoxError5
         '
-        Me.ComboBoxError5.Items.AddRange(New Object() {"Off", "On"})
+        Me.ComboBoxError5.Items.AddRange(New Object() {resources.GetString("ComboBoxError5.Items"), resources.GetString("ComboBoxError5.Items1")})
         Me.ComboBoxError5.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxError5.Location = New System.Drawing.Point(430, 42)
         Me.ComboBoxError5.Name = "ComboBoxError5"
@@ -631,7 +632,7 @@ Partial Class Procedura_guidata
         Me.Label94.Location = New System.Drawing.Point(10, 10)
         Me.Label94.Name = "Label94"
         Me.Label94.Size = New System.Drawing.Size(540, 40)
-        Me.Label94.Text = "Time without Modbus traffic before the safety values apply."
+        resources.ApplyResources(Me.Label94, "Label94")
         '
         'GroupBoxTraffico
         '
@@ -639,7 +640,7 @@ Partial Class Procedura_guidata
         Me.GroupBoxTraffico.Location = New System.Drawing.Point(10, 60)
         Me.GroupBoxTraffico.Name = "GroupBoxTraffico"
         Me.GroupBoxTraffico.Size = New System.Drawing.Size(540, 90)
-        Me.GroupBoxTraffico.Text = "Traffic timeout"
+        resources.ApplyResources(Me.GroupBoxTraffico, "GroupBoxTraffico")
         '
         'TrackBarSafeTimer
         '
@@ -663,25 +664,25 @@ Partial Class Procedura_guidata
         Me.Label95.Location = New System.Drawing.Point(485, 23)
         Me.Label95.Name = "Label95"
         Me.Label95.Size = New System.Drawing.Size(50, 20)
-        Me.Label95.Text = "s"
+        resources.ApplyResources(Me.Label95, "Label95")
         '
         'Label96
         '
         Me.Label96.Location = New System.Drawing.Point(10, 10)
         Me.Label96.Name = "Label96"
         Me.Label96.Size = New System.Drawing.Size(540, 40)
-        Me.Label96.Text = "Modbus settings of the module."
+        resources.ApplyResources(Me.Label96, "Label96")
         '
         'Label97
         '
         Me.Label97.Location = New System.Drawing.Point(10, 63)
         Me.Label97.Name = "Label97"
         Me.Label97.Size = New System.Drawing.Size(150, 20)
-        Me.Label97.Text = "Settings from"
+        resources.ApplyResources(Me.Label97, "Label97")
         '
         'cmbMBon
         '
-        Me.cmbMBon.Items.AddRange(New Object() {"DIP switches", "Software"})
+        Me.cmbMBon.Items.AddRange(New Object() {resources.GetString("cmbMBon.Items"), resources.GetString("cmbMBon.Items1")})
         Me.cmbMBon.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbMBon.Location = New System.Drawing.Point(170, 60)
         Me.cmbMBon.Name = "cmbMBon"
@@ -693,14 +694,14 @@ Partial Class Procedura_guidata
         Me.gboxModbus.Location = New System.Drawing.Point(10, 90)
         Me.gboxModbus.Name = "gboxModbus"
         Me.gboxModbus.Size = New System.Drawing.Size(540, 150)
-        Me.gboxModbus.Text = "Modbus"
+        resources.ApplyResources(Me.gboxModbus, "gboxModbus")
         '
         'Label98
         '
         Me.Label98.Location = New System.Drawing.Point(10, 23)
         Me.Label98.Name = "Label98"
         Me.Label98.Size = New System.Drawing.Size(150, 20)
-        Me.Label98.Text = "Baud rate"
+        resources.ApplyResources(Me.Label98, "Label98")
         '
         'cmbMBbaud
         '
@@ -715,11 +716,11 @@ Partial Class Procedura_guidata
         Me.Label99.Location = New System.Drawing.Point(10, 53)
         Me.Label99.Name = "Label99"
         Me.Label99.Size = New System.Drawing.Size(150, 20)
-        Me.Label99.Text = "Parity"
+        resources.ApplyResources(Me.Label99, "Label99")
         '
         'cmbMBparity
         '
-        Me.cmbMBparity.Items.AddRange(New Object() {"None", "Even", "Odd"})
+        Me.cmbMBparity.Items.AddRange(New Object() {resources.GetString("cmbMBparity.Items"), resources.GetString("cmbMBparity.Items1"), resources.GetString("cmbMBparity.Items2")})
         Me.cmbMBparity.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbMBparity.Location = New System.Drawing.Point(160, 50)
         Me.cmbMBparity.Name = "cmbMBparity"
@@ -730,7 +731,7 @@ Partial Class Procedura_guidata
         Me.Label100.Location = New System.Drawing.Point(10, 83)
         Me.Label100.Name = "Label100"
         Me.Label100.Size = New System.Drawing.Size(150, 20)
-        Me.Label100.Text = "Address"
+        resources.ApplyResources(Me.Label100, "Label100")
         '
         'numMBaddr
         '
@@ -746,7 +747,7 @@ Partial Class Procedura_guidata
         Me.Label101.Location = New System.Drawing.Point(10, 113)
         Me.Label101.Name = "Label101"
         Me.Label101.Size = New System.Drawing.Size(150, 20)
-        Me.Label101.Text = "Answer delay"
+        resources.ApplyResources(Me.Label101, "Label101")
         '
         'ComboBoxDelay
         '
@@ -761,7 +762,7 @@ Partial Class Procedura_guidata
         Me.Label123.Location = New System.Drawing.Point(10, 10)
         Me.Label123.Name = "Label123"
         Me.Label123.Size = New System.Drawing.Size(540, 40)
-        Me.Label123.Text = "The configuration is ready: send it to the module or save it to a file."
+        resources.ApplyResources(Me.Label123, "Label123")
         '
         'Picture1_Dip
         '
@@ -774,21 +775,21 @@ Partial Class Procedura_guidata
         Me.Label_addr_sw.Location = New System.Drawing.Point(220, 60)
         Me.Label_addr_sw.Name = "Label_addr_sw"
         Me.Label_addr_sw.Size = New System.Drawing.Size(330, 20)
-        Me.Label_addr_sw.Text = "Set the address on the DIP switches."
+        resources.ApplyResources(Me.Label_addr_sw, "Label_addr_sw")
         '
         'Label_baud_sw
         '
         Me.Label_baud_sw.Location = New System.Drawing.Point(220, 85)
         Me.Label_baud_sw.Name = "Label_baud_sw"
         Me.Label_baud_sw.Size = New System.Drawing.Size(330, 20)
-        Me.Label_baud_sw.Text = "Set the baud rate on the DIP switches."
+        resources.ApplyResources(Me.Label_baud_sw, "Label_baud_sw")
         '
         'Btn_InviaCfg
         '
         Me.Btn_InviaCfg.Location = New System.Drawing.Point(10, 140)
         Me.Btn_InviaCfg.Name = "Btn_InviaCfg"
         Me.Btn_InviaCfg.Size = New System.Drawing.Size(200, 30)
-        Me.Btn_InviaCfg.Text = "Send to module"
+        resources.ApplyResources(Me.Btn_InviaCfg, "Btn_InviaCfg")
         '
         'pBar1
         '
@@ -802,56 +803,56 @@ Partial Class Procedura_guidata
         Me.btnSaveCfgFile.Location = New System.Drawing.Point(10, 180)
         Me.btnSaveCfgFile.Name = "btnSaveCfgFile"
         Me.btnSaveCfgFile.Size = New System.Drawing.Size(200, 30)
-        Me.btnSaveCfgFile.Text = "Save to file"
+        resources.ApplyResources(Me.btnSaveCfgFile, "btnSaveCfgFile")
         '
         'Label124
         '
         Me.Label124.Location = New System.Drawing.Point(10, 10)
         Me.Label124.Name = "Label124"
         Me.Label124.Size = New System.Drawing.Size(540, 40)
-        Me.Label124.Text = "Configuration menu."
+        resources.ApplyResources(Me.Label124, "Label124")
         '
         'btnNuovaCfg
         '
         Me.btnNuovaCfg.Location = New System.Drawing.Point(10, 60)
         Me.btnNuovaCfg.Name = "btnNuovaCfg"
         Me.btnNuovaCfg.Size = New System.Drawing.Size(200, 30)
-        Me.btnNuovaCfg.Text = "New configuration"
+        resources.ApplyResources(Me.btnNuovaCfg, "btnNuovaCfg")
         '
         'btnModCfg
         '
         Me.btnModCfg.Location = New System.Drawing.Point(10, 100)
         Me.btnModCfg.Name = "btnModCfg"
         Me.btnModCfg.Size = New System.Drawing.Size(200, 30)
-        Me.btnModCfg.Text = "Open configuration"
+        resources.ApplyResources(Me.btnModCfg, "btnModCfg")
         '
         'btnTestCfg
         '
         Me.btnTestCfg.Location = New System.Drawing.Point(10, 140)
         Me.btnTestCfg.Name = "btnTestCfg"
         Me.btnTestCfg.Size = New System.Drawing.Size(200, 30)
-        Me.btnTestCfg.Text = "Test outputs"
+        resources.ApplyResources(Me.btnTestCfg, "btnTestCfg")
         '
         'Label125
         '
         Me.Label125.Location = New System.Drawing.Point(10, 10)
         Me.Label125.Name = "Label125"
         Me.Label125.Size = New System.Drawing.Size(540, 40)
-        Me.Label125.Text = "Where is the configuration to open?"
+        resources.ApplyResources(Me.Label125, "Label125")
         '
         'btnLoadFile
         '
         Me.btnLoadFile.Location = New System.Drawing.Point(10, 60)
         Me.btnLoadFile.Name = "btnLoadFile"
         Me.btnLoadFile.Size = New System.Drawing.Size(200, 30)
-        Me.btnLoadFile.Text = "Load from file"
+        resources.ApplyResources(Me.btnLoadFile, "btnLoadFile")
         '
         'btnLoadStrum
         '
         Me.btnLoadStrum.Location = New System.Drawing.Point(10, 100)
         Me.btnLoadStrum.Name = "btnLoadStrum"
         Me.btnLoadStrum.Size = New System.Drawing.Size(200, 30)
-        Me.btnLoadStrum.Text = "Read from module"
+        resources.ApplyResources(Me.btnLoadStrum, "btnLoadStrum")
         '
         'pBar2
         '
@@ -865,21 +866,21 @@ Partial Class Procedura_guidata
         Me.Label126.Location = New System.Drawing.Point(10, 10)
         Me.Label126.Name = "Label126"
         Me.Label126.Size = New System.Drawing.Size(540, 40)
-        Me.Label126.Text = "The configuration is loaded."
+        resources.ApplyResources(Me.Label126, "Label126")
         '
         'btnChangeCfg
         '
         Me.btnChangeCfg.Location = New System.Drawing.Point(10, 60)
         Me.btnChangeCfg.Name = "btnChangeCfg"
         Me.btnChangeCfg.Size = New System.Drawing.Size(200, 30)
-        Me.btnChangeCfg.Text = "Change"
+        resources.ApplyResources(Me.btnChangeCfg, "btnChangeCfg")
         '
         'btnSendStrum
         '
         Me.btnSendStrum.Location = New System.Drawing.Point(10, 100)
         Me.btnSendStrum.Name = "btnSendStrum"
         Me.btnSendStrum.Size = New System.Drawing.Size(200, 30)
-        Me.btnSendStrum.Text = "Send to module"
+        resources.ApplyResources(Me.btnSendStrum, "btnSendStrum")
         '
         'pBar3
         '
@@ -893,28 +894,28 @@ Partial Class Procedura_guidata
         Me.btnSendMultipleStrum.Location = New System.Drawing.Point(10, 140)
         Me.btnSendMultipleStrum.Name = "btnSendMultipleStrum"
         Me.btnSendMultipleStrum.Size = New System.Drawing.Size(200, 30)
-        Me.btnSendMultipleStrum.Text = "Copy to several modules"
+        resources.ApplyResources(Me.btnSendMultipleStrum, "btnSendMultipleStrum")
         '
         'ButtonTornaMenuCfg
         '
         Me.ButtonTornaMenuCfg.Location = New System.Drawing.Point(10, 180)
         Me.ButtonTornaMenuCfg.Name = "ButtonTornaMenuCfg"
         Me.ButtonTornaMenuCfg.Size = New System.Drawing.Size(200, 30)
-        Me.ButtonTornaMenuCfg.Text = "Configuration menu"
+        resources.ApplyResources(Me.ButtonTornaMenuCfg, "ButtonTornaMenuCfg")
         '
         'Label127
         '
         Me.Label127.Location = New System.Drawing.Point(10, 10)
         Me.Label127.Name = "Label127"
         Me.Label127.Size = New System.Drawing.Size(540, 40)
-        Me.Label127.Text = "Connect the next module, set the address it must take and send."
+        resources.ApplyResources(Me.Label127, "Label127")
         '
         'Label128
         '
         Me.Label128.Location = New System.Drawing.Point(10, 63)
         Me.Label128.Name = "Label128"
         Me.Label128.Size = New System.Drawing.Size(150, 20)
-        Me.Label128.Text = "Address"
+        resources.ApplyResources(Me.Label128, "Label128")
         '
         'numAddrSendMult
         '
@@ -930,7 +931,7 @@ Partial Class Procedura_guidata
         Me.btn_sendClone.Location = New System.Drawing.Point(10, 100)
         Me.btn_sendClone.Name = "btn_sendClone"
         Me.btn_sendClone.Size = New System.Drawing.Size(200, 30)
-        Me.btn_sendClone.Text = "Send copy"
+        resources.ApplyResources(Me.btn_sendClone, "btn_sendClone")
         '
         'pBarMult
         '
@@ -944,7 +945,7 @@ Partial Class Procedura_guidata
         Me.Label129.Location = New System.Drawing.Point(10, 10)
         Me.Label129.Name = "Label129"
         Me.Label129.Size = New System.Drawing.Size(540, 40)
-        Me.Label129.Text = "Output test: press a button to switch its output."
+        resources.ApplyResources(Me.Label129, "Label129")
         '
         'Led_out1
         '
@@ -958,7 +959,7 @@ Partial Class Procedura_guidata
         Me.Button1.Location = New System.Drawing.Point(10, 95)
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(95, 30)
-        Me.Button1.Text = "Output 1"
+        resources.ApplyResources(Me.Button1, "Button1")
         '
         'Led_out2
         '
@@ -972,7 +973,7 @@ Partial Class Procedura_guidata
         Me.Button_output2.Location = New System.Drawing.Point(115, 95)
         Me.Button_output2.Name = "Button_output2"
         Me.Button_output2.Size = New System.Drawing.Size(95, 30)
-        Me.Button_output2.Text = "Output 2"
+        resources.ApplyResources(Me.Button_output2, "Button_output2")
         '
         'Led_out3
         '
@@ -986,7 +987,7 @@ Partial Class Procedura_guidata
         Me.Button_output3.Location = New System.Drawing.Point(220, 95)
         Me.Button_output3.Name = "Button_output3"
         Me.Button_output3.Size = New System.Drawing.Size(95, 30)
-        Me.Button_output3.Text = "Output 3"
+        resources.ApplyResources(Me.Button_output3, "Button_output3")
         '
         'Led_out4
         '
@@ -1000,7 +1001,7 @@ Partial Class Procedura_guidata
         Me.Button_output4.Location = New System.Drawing.Point(325, 95)
         Me.Button_output4.Name = "Button_output4"
         Me.Button_output4.Size = New System.Drawing.Size(95, 30)
-        Me.Button_output4.Text = "Output 4"
+        resources.ApplyResources(Me.Button_output4, "Button_output4")
         '
         'Led_out5
         '
@@ -1014,7 +1015,7 @@ Partial Class Procedura_guidata
         Me.Button_output5.Location = New System.Drawing.Point(430, 95)
         Me.Button_output5.Name = "Button_output5"
         Me.Button_output5.Size = New System.Drawing.Size(95, 30)
-        Me.Button_output5.Text = "Output 5"
+        resources.ApplyResources(Me.Button_output5, "Button_output5")
         '
         'pBarReading
         '
@@ -1040,28 +1041,28 @@ Partial Class Procedura_guidata
         Me.btnHelp.Location = New System.Drawing.Point(200, 425)
         Me.btnHelp.Name = "btnHelp"
         Me.btnHelp.Size = New System.Drawing.Size(75, 25)
-        Me.btnHelp.Text = "Help"
+        resources.ApplyResources(Me.btnHelp, "btnHelp")
         '
         'ButtonHome
         '
         Me.ButtonHome.Location = New System.Drawing.Point(281, 425)
         Me.ButtonHome.Name = "ButtonHome"
         Me.ButtonHome.Size = New System.Drawing.Size(75, 25)
-        Me.ButtonHome.Text = "Home"
+        resources.ApplyResources(Me.ButtonHome, "ButtonHome")
         '
         'btnIndietro
         '
         Me.btnIndietro.Location = New System.Drawing.Point(432, 425)
         Me.btnIndietro.Name = "btnIndietro"
         Me.btnIndietro.Size = New System.Drawing.Size(75, 25)
-        Me.btnIndietro.Text = "< Back"
+        resources.ApplyResources(Me.btnIndietro, "btnIndietro")
         '
         'btnAvanti
         '
         Me.btnAvanti.Location = New System.Drawing.Point(513, 425)
         Me.btnAvanti.Name = "btnAvanti"
         Me.btnAvanti.Size = New System.Drawing.Size(75, 25)
-        Me.btnAvanti.Text = "Next >"
+        resources.ApplyResources(Me.btnAvanti, "btnAvanti")
         '
         'Timer2
         '
@@ -1086,7 +1087,7 @@ Partial Class Procedura_guidata
         Me.MaximizeBox = False
         Me.Name = "Procedura_guidata"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "Easy Z-D-OUT"
+        resources.ApplyResources(Me, "$this")
         CType(Me.numModbusAddr, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.TrackBarSafeTimer, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.numMBaddr, System.ComponentModel.ISupportInitialize).EndInit()

@@ -215,6 +215,7 @@ Public Class JobTests
         Try
             Dim again As Procedura_guidata = NewWizard()
             Assert.Equal("Non connesso", again.txtStato.Text)
+            Assert.Equal("Avanti >", again.btnAvanti.Text)
             again.Dispose()
         Finally
             Threading.Thread.CurrentThread.CurrentUICulture = Globalization.CultureInfo.InvariantCulture

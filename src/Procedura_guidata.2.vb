@@ -509,10 +509,6 @@ Partial Public Class Procedura_guidata
             End If
 
             pBarReading.Value = 0
-            'Chiudo la comunicazione
-            If (mCom.Serial_isOpen) Then
-                mCom.Serial_Close()
-            End If
             pBarReading.Value = 50
 
             Dim registerReadRele As Integer() = New Integer() {}

@@ -77,13 +77,18 @@ Partial Public Class Procedura_guidata
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ' Polling stops so Timer4 cannot send its own request between this read and write. It
-        ' restarts only after the write.
+        ' restarts after the write, or at once when the module does not answer the read, so that
+        ' its next tick reports the lost module.
         Timer4.Stop()
 
         Dim v As Integer()
         Dim index As Integer
         ReDim v(1)
         v = mRtu.Read_Holding_Registers(1, 1)
+        If v.Length = 0 Then
+            Timer4.Start()
+            Return
+        End If
         index = v(0)
         If (index And 1) <> 0 Then
             ' &HFFFFFFFE is Integer -2, so every bit except bit 0 is kept.
@@ -116,6 +121,10 @@ Partial Public Class Procedura_guidata
         Dim index As Integer
         ReDim v(1)
         v = mRtu.Read_Holding_Registers(1, 1)
+        If v.Length = 0 Then
+            Timer4.Start()
+            Return
+        End If
         index = v(0)
         If (index And 2) <> 0 Then
             v(0) = v(0) And &HFFFFFFFD
@@ -145,6 +154,10 @@ Partial Public Class Procedura_guidata
         Dim index As Integer
         ReDim v(1)
         v = mRtu.Read_Holding_Registers(1, 1)
+        If v.Length = 0 Then
+            Timer4.Start()
+            Return
+        End If
         index = v(0)
         If (index And 4) <> 0 Then
             v(0) = v(0) And &HFFFFFFFB
@@ -174,6 +187,10 @@ Partial Public Class Procedura_guidata
         Dim index As Integer
         ReDim v(1)
         v = mRtu.Read_Holding_Registers(1, 1)
+        If v.Length = 0 Then
+            Timer4.Start()
+            Return
+        End If
         index = v(0)
         If (index And 8) <> 0 Then
             v(0) = v(0) And &HFFFFFFF7
@@ -203,6 +220,10 @@ Partial Public Class Procedura_guidata
         Dim index As Integer
         ReDim v(1)
         v = mRtu.Read_Holding_Registers(1, 1)
+        If v.Length = 0 Then
+            Timer4.Start()
+            Return
+        End If
         index = v(0)
         If (index And &H10) <> 0 Then
             v(0) = v(0) And &HFFFFFFEF

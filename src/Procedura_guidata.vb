@@ -567,10 +567,9 @@ Partial Public Class Procedura_guidata
 
             b = mRtu.Read_Holding_Registers(0, 1)
 
-            ' The register value is divided by 256 and rounded to the nearest even integer by
-            ' CInt, so any reply from 384 to 640 counts as the module. For example, 512 (0x0200)
-            ' gives exactly 2, and 384 gives 1.5, which rounds to 2.
-            If b.Length = 1 AndAlso CInt(b(0) / 256) = 2 Then
+            ' The high byte of the register identifies the module: any reply from 512 (0x0200)
+            ' to 767 (0x02FF) counts as the module.
+            If b.Length = 1 AndAlso b(0) \ 256 = 2 Then
                 Return True
             Else
                 mCom.Serial_Close()
@@ -608,7 +607,7 @@ Partial Public Class Procedura_guidata
             txtStato.Text = My.Resources.StNonConnesso
             stato = 1
 
-            btnIndietro.Enabled = False
+            btnIndietro.Enabled = True
             btnAvanti.Enabled = True
 
         ElseIf stato = 4 Then
@@ -833,9 +832,6 @@ Partial Public Class Procedura_guidata
 
                 'faccio comparire il tabulator che ora serve
                 Me.nuovaTab()
-
-                ' visualizzo come connesso
-                showStato()
             End If
 
         Else

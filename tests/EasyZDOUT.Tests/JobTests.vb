@@ -192,7 +192,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub TestOutputs_ShowsAndTogglesOutputs()
-        StartModule()
+        Dim zdout As Process = StartModule()
         ConnectManually()
         Press(f.btnTestCfg)
         Assert.Same(f.TabPage13, Page)
@@ -205,6 +205,13 @@ Public Class JobTests
         Press(f.Button_output3)
         Assert.Equal(1, ModuleRegisters(1, 1).Single())
         Assert.True(WaitFor(Function() Lit(f.Led_out1) AndAlso Not Lit(f.Led_out3)))
+        ' A toggle the module no longer answers restarts polling, which reports the lost module.
+        StopModule(zdout)
+        Dim shown = Answer(Sub()
+                               Press(f.Button_output2)
+                               Assert.True(WaitFor(Function() Page Is f.TabPage2))
+                           End Sub)
+        Assert.Equal(R.CambioParModbus, shown.Single())
     End Sub
 
     <Fact>

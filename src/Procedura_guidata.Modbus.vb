@@ -1,4 +1,4 @@
-Imports Controlli
+Imports Controlli_Dratefen.Controlli
 Imports System.IO.Ports
 Imports System.Threading
 

@@ -7,50 +7,47 @@ Partial Public Class Procedura_guidata
 
     'Funzione di caricamento della struttura file.def
     Private Sub loadCfgDefFromFile()
-        Dim str1 As String
         Try
-            str1 = default_ini
-
             'Leggo tutte le sezioni e carico i parametri
-            decodeCmb(cmbMBon, clsINI.INI_LEGGI(str1, sezMain, keyMBon, ""))
-            decodeCmb(cmbMBbaud, clsINI.INI_LEGGI(str1, sezMain, keyMBbaud, ""))
-            decodeCmb(cmbMBparity, clsINI.INI_LEGGI(str1, sezMain, keyMBparity, ""))
+            decodeCmb(cmbMBon, clsINI.INI_LEGGI(default_ini, sezMain, keyMBon, ""))
+            decodeCmb(cmbMBbaud, clsINI.INI_LEGGI(default_ini, sezMain, keyMBbaud, ""))
+            decodeCmb(cmbMBparity, clsINI.INI_LEGGI(default_ini, sezMain, keyMBparity, ""))
             ' This converts the INI string; an empty, non-numeric or out-of-range value throws.
-            numMBaddr.Value = clsINI.INI_LEGGI(str1, sezMain, keyMBaddr, "")
-            decodeCmb(ComboBoxDelay, clsINI.INI_LEGGI(str1, sezMain, keyMBdelay, ""))
-            decodeCmb(ComboBoxTipoUscite, clsINI.INI_LEGGI(str1, sezMain, keyNoNc, ""))
+            numMBaddr.Value = clsINI.INI_LEGGI(default_ini, sezMain, keyMBaddr, "")
+            decodeCmb(ComboBoxDelay, clsINI.INI_LEGGI(default_ini, sezMain, keyMBdelay, ""))
+            decodeCmb(ComboBoxTipoUscite, clsINI.INI_LEGGI(default_ini, sezMain, keyNoNc, ""))
 
-            decodeCmb(ComboBoxErrorMode, clsINI.INI_LEGGI(str1, sezMain, KeyOutErrMode, ""))
+            decodeCmb(ComboBoxErrorMode, clsINI.INI_LEGGI(default_ini, sezMain, KeyOutErrMode, ""))
 
-            TrackBarSafeTimer.Value = clsINI.INI_LEGGI(str1, sezMain, KeySafeTime, "")
+            TrackBarSafeTimer.Value = clsINI.INI_LEGGI(default_ini, sezMain, KeySafeTime, "")
             Dim valore As Byte
             ' The file holds combo indices, not register values. No NC inversion happens here;
             ' sendModbus applies it when sending. Bit 0 is output 1 and bit 4 is output 5.
-            If (CLng(clsINI.INI_LEGGI(str1, sezMain, KeyOutSafety, "")) And 1) <> 0 Then
+            If (CLng(clsINI.INI_LEGGI(default_ini, sezMain, KeyOutSafety, "")) And 1) <> 0 Then
                 valore = 1
             Else
                 valore = 0
             End If
             ComboBoxError1.SelectedIndex = valore
-            If (CLng(clsINI.INI_LEGGI(str1, sezMain, KeyOutSafety, "")) And 2) <> 0 Then
+            If (CLng(clsINI.INI_LEGGI(default_ini, sezMain, KeyOutSafety, "")) And 2) <> 0 Then
                 valore = 1
             Else
                 valore = 0
             End If
             ComboBoxError2.SelectedIndex = valore
-            If (CLng(clsINI.INI_LEGGI(str1, sezMain, KeyOutSafety, "")) And 4) <> 0 Then
+            If (CLng(clsINI.INI_LEGGI(default_ini, sezMain, KeyOutSafety, "")) And 4) <> 0 Then
                 valore = 1
             Else
                 valore = 0
             End If
             ComboBoxError3.SelectedIndex = valore
-            If (CLng(clsINI.INI_LEGGI(str1, sezMain, KeyOutSafety, "")) And 8) <> 0 Then
+            If (CLng(clsINI.INI_LEGGI(default_ini, sezMain, KeyOutSafety, "")) And 8) <> 0 Then
                 valore = 1
             Else
                 valore = 0
             End If
             ComboBoxError4.SelectedIndex = valore
-            If (CLng(clsINI.INI_LEGGI(str1, sezMain, KeyOutSafety, "")) And 16) <> 0 Then
+            If (CLng(clsINI.INI_LEGGI(default_ini, sezMain, KeyOutSafety, "")) And 16) <> 0 Then
                 valore = 1
             Else
                 valore = 0
@@ -104,8 +101,7 @@ Partial Public Class Procedura_guidata
             mRtu.Address = numModbusAddr.Value
             mRtu.Timeout = 300
 
-            Dim configurazione As Integer() = New Integer() {}
-            Dim riservato As Byte() = New Byte() {}
+            Dim configurazione As Integer()
             Dim parita_reg As Byte
 
 
@@ -254,8 +250,7 @@ Partial Public Class Procedura_guidata
             mRtu.Timeout = 300
 
 
-            Dim configurazione As Integer() = New Integer() {}
-            configurazione = New Integer(4) {}
+            Dim configurazione As Integer()
             mRtu.Write_Single_Register(6, 1)
             configurazione = mRtu.Read_Holding_Registers(7, 1)
             If (configurazione.Length = 0) Then
@@ -511,8 +506,7 @@ Partial Public Class Procedura_guidata
             pBarReading.Value = 0
             pBarReading.Value = 50
 
-            Dim registerReadRele As Integer() = New Integer() {}
-            registerReadRele = New Integer(5) {}
+            Dim registerReadRele As Integer()
 
             ' Register 4 is the flag word, the third register of the block read at 2. When its bit
             ' 0 is set the outputs are NC, so the lamps below are inverted.
@@ -649,7 +643,7 @@ Partial Public Class Procedura_guidata
     Dim ra_newAddr As Boolean = True
     Dim offline As Boolean = False
     Dim defaultBaudRateIndex As Integer = 6
-    Dim lastBaudRateIndex As Integer = 6
+    Dim lastBaudRateIndex As Integer = defaultBaudRateIndex
     Dim inifile As String = ""
     Dim cult As String = "en"
     Dim ricautAddr As Integer = 1
@@ -719,7 +713,7 @@ Partial Public Class Procedura_guidata
         showHelp()
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonHome.Click
+    Private Sub ButtonHome_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonHome.Click
         ' All three timers stop before returning to stato 1, so none keeps running on the home
         ' page.
         Timer4.Stop()
@@ -820,7 +814,7 @@ Partial Public Class Procedura_guidata
         End Try
     End Sub
 
-    Private Sub Timer2_Tick_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
+    Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
         Timer2_action()
     End Sub
 

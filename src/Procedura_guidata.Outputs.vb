@@ -81,16 +81,12 @@ Partial Public Class Procedura_guidata
         ' its next tick reports the lost module.
         Timer4.Stop()
 
-        Dim v As Integer()
-        Dim index As Integer
-        ReDim v(1)
-        v = mRtu.Read_Holding_Registers(1, 1)
+        Dim v As Integer() = mRtu.Read_Holding_Registers(1, 1)
         If v.Length = 0 Then
             Timer4.Start()
             Return
         End If
-        index = v(0)
-        If (index And 1) <> 0 Then
+        If (v(0) And 1) <> 0 Then
             ' &HFFFFFFFE is Integer -2, so every bit except bit 0 is kept.
             v(0) = v(0) And &HFFFFFFFE
             ' With a nonzero inversione_uscite a set bit means the output is off, so the LED shows
@@ -117,16 +113,12 @@ Partial Public Class Procedura_guidata
     ''' </summary>
     Private Sub Button_output2_Click(sender As Object, e As EventArgs) Handles Button_output2.Click
         Timer4.Stop()
-        Dim v As Integer()
-        Dim index As Integer
-        ReDim v(1)
-        v = mRtu.Read_Holding_Registers(1, 1)
+        Dim v As Integer() = mRtu.Read_Holding_Registers(1, 1)
         If v.Length = 0 Then
             Timer4.Start()
             Return
         End If
-        index = v(0)
-        If (index And 2) <> 0 Then
+        If (v(0) And 2) <> 0 Then
             v(0) = v(0) And &HFFFFFFFD
             If inversione_uscite <> 0 Then
                 Led_out2.BackgroundImage = My.Resources.led_acceso
@@ -150,16 +142,12 @@ Partial Public Class Procedura_guidata
     ''' </summary>
     Private Sub Button_output3_Click(sender As Object, e As EventArgs) Handles Button_output3.Click
         Timer4.Stop()
-        Dim v As Integer()
-        Dim index As Integer
-        ReDim v(1)
-        v = mRtu.Read_Holding_Registers(1, 1)
+        Dim v As Integer() = mRtu.Read_Holding_Registers(1, 1)
         If v.Length = 0 Then
             Timer4.Start()
             Return
         End If
-        index = v(0)
-        If (index And 4) <> 0 Then
+        If (v(0) And 4) <> 0 Then
             v(0) = v(0) And &HFFFFFFFB
             If inversione_uscite <> 0 Then
                 Led_out3.BackgroundImage = My.Resources.led_acceso
@@ -183,16 +171,12 @@ Partial Public Class Procedura_guidata
     ''' </summary>
     Private Sub Button_output4_Click(sender As Object, e As EventArgs) Handles Button_output4.Click
         Timer4.Stop()
-        Dim v As Integer()
-        Dim index As Integer
-        ReDim v(1)
-        v = mRtu.Read_Holding_Registers(1, 1)
+        Dim v As Integer() = mRtu.Read_Holding_Registers(1, 1)
         If v.Length = 0 Then
             Timer4.Start()
             Return
         End If
-        index = v(0)
-        If (index And 8) <> 0 Then
+        If (v(0) And 8) <> 0 Then
             v(0) = v(0) And &HFFFFFFF7
             If inversione_uscite <> 0 Then
                 Led_out4.BackgroundImage = My.Resources.led_acceso
@@ -216,16 +200,12 @@ Partial Public Class Procedura_guidata
     ''' </summary>
     Private Sub Button_output5_Click(sender As Object, e As EventArgs) Handles Button_output5.Click
         Timer4.Stop()
-        Dim v As Integer()
-        Dim index As Integer
-        ReDim v(1)
-        v = mRtu.Read_Holding_Registers(1, 1)
+        Dim v As Integer() = mRtu.Read_Holding_Registers(1, 1)
         If v.Length = 0 Then
             Timer4.Start()
             Return
         End If
-        index = v(0)
-        If (index And &H10) <> 0 Then
+        If (v(0) And &H10) <> 0 Then
             v(0) = v(0) And &HFFFFFFEF
             If inversione_uscite <> 0 Then
                 Led_out5.BackgroundImage = My.Resources.led_acceso
@@ -270,12 +250,11 @@ Partial Public Class Procedura_guidata
             mRtu.nRetry = 3
             mRtu.Timeout = 800
             mRtu.Address = addr
-            ReDim v(-1)
             v = mRtu.Read_Holding_Registers(8, 1)
             If v.Length = 1 Then
                 ' fw is updated even when the release then fails the check.
                 fw = v(0)
-                If (v(0)) < 1750 Then
+                If v(0) < 1750 Then
                     ' The port is closed on every return path, so the caller has to reopen it.
                     Me.mCom.Serial_Close()
                     Return False

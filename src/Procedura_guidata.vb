@@ -95,8 +95,7 @@ Partial Public Class Procedura_guidata
         'seleziono lo stato iniziale 
         stato = 0
 
-        Dim t As TabPage = tabs(stato)
-        TabControl1.TabPages.Add(t)
+        TabControl1.TabPages.Add(tabs(stato))
         TabControl1.TabPages(0).Text = ""
 
         'abilito i pulsanti di avanzamento progressivo
@@ -209,7 +208,7 @@ Partial Public Class Procedura_guidata
         ' The product is computed as a Double and converted back to UInteger. For example, 3
         ' shifted by 4 gives 48. With VB's default overflow checks, results above
         ' UInteger.MaxValue raise OverflowException instead of losing the high bits.
-        Return CDbl(valore) * (2 ^ nr_bit)
+        Return valore * (2 ^ nr_bit)
     End Function
 
     Private Sub Procedura_guidata_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
@@ -348,8 +347,7 @@ Partial Public Class Procedura_guidata
     ''' ricerca il modulo sulle com disponibili con i parametri di fabbrica
     ''' </summary>
     Private Function ricercaOffline() As Boolean
-        Dim AvbCom(-1) As String 'array delle com da testare
-        AvbCom = mCom.Get_Serial()
+        Dim AvbCom As String() = mCom.Get_Serial() 'array delle com da testare
         ' Sorting is by text, so "COM10" sorts before "COM3". After reversing, {COM1, COM10, COM3}
         ' is tried as COM3, COM10, COM1.
         Array.Sort(AvbCom)
@@ -524,9 +522,6 @@ Partial Public Class Procedura_guidata
 
     End Sub
 
-    Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Timer2_action()
-    End Sub
     ''' <summary>
     ''' Serve per verificare che il modulo e collegato
     ''' </summary>
@@ -563,9 +558,7 @@ Partial Public Class Procedura_guidata
 
             mRtu.Address = addr
 
-            Dim b(-1) As Integer
-
-            b = mRtu.Read_Holding_Registers(0, 1)
+            Dim b As Integer() = mRtu.Read_Holding_Registers(0, 1)
 
             ' The high byte of the register identifies the module: any reply from 512 (0x0200)
             ' to 767 (0x02FF) counts as the module.
@@ -1000,7 +993,7 @@ Partial Public Class Procedura_guidata
                 decodeCmb(cmbMBbaud, INI_LEGGI(path_file, sezMain, keyMBbaud, ""))
                 decodeCmb(cmbMBparity, INI_LEGGI(path_file, sezMain, keyMBparity, ""))
                 ' The stored text is converted implicitly. A value outside the control's
-                ' Minimum..Maximum throws, and so does the TrackBar at 929.
+                ' Minimum..Maximum throws, and so does the TrackBar below.
                 Me.numMBaddr.Value = INI_LEGGI(path_file, sezMain, keyMBaddr, "")
                 decodeCmb(Me.ComboBoxDelay, INI_LEGGI(path_file, sezMain, keyMBdelay, ""))
                 decodeCmb(ComboBoxTipoUscite, INI_LEGGI(path_file, sezMain, keyNoNc, ""))

@@ -325,20 +325,6 @@ Partial Public Class Procedura_guidata
         End If
     End Sub
 
-    Private Sub stato8()
-        ' Index 0 shows the address and baud labels instead of the DIP switch picture.
-        If Me.cmbMBon.SelectedIndex = 0 Then
-            Me.Picture1_Dip.Visible = False
-            Me.Label_addr_sw.Visible = True
-            Me.Label_baud_sw.Visible = True
-
-        Else
-            Me.Picture1_Dip.Visible = True
-            Me.Label_addr_sw.Visible = False
-            Me.Label_baud_sw.Visible = False
-        End If
-    End Sub
-
     Private Sub ComboBoxErrorMode_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxErrorMode.SelectedIndexChanged
         stato5()
     End Sub
